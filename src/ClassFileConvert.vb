@@ -1,0 +1,518 @@
+Imports System.IO
+
+Public Class ClassFileConvert
+    Dim mylist As New List(Of Byte)
+    Dim key As Byte = CByte(&HAA)
+
+
+    Private Function DoXOR(ByVal ch As Byte) As Byte
+        Return ch Xor key
+    End Function
+
+
+    Private Function DONibbleExchange(ByVal ch As Byte) As Byte
+        Return CByte((((ch And &HF0) >> 4) + ((ch And &HF) << 4)))
+    End Function
+
+    Private Function DoXORNibbleExchange(ByVal ch As Byte) As Byte
+        Return DONibbleExchange(DoXOR(ch))
+    End Function
+
+    Private Function DoXORNibbleExchangeForAll() As String
+        Dim myed As System.Text.Encoding = System.Text.Encoding.GetEncoding("IBM437")
+        Dim a(mylist.Count - 1) As Byte
+        Dim str_return As String
+        For i As Integer = 0 To mylist.Count - 1
+            a(i) = mylist(i)
+        Next
+        str_return = myed.GetString(a)
+        Return str_return
+    End Function
+    Private Function DoXORNibbleExchangeForAll_Byte() As Byte()
+        Dim a(mylist.Count - 1) As Byte
+        Dim str_return As String = Nothing
+        For i As Integer = 0 To mylist.Count - 1
+            a(i) = mylist(i)
+        Next
+        Return a
+    End Function
+
+    Public Function SaveStringToByteFile(ByVal atr_w As String, ByVal filename As String) As Boolean
+        Dim b() As Byte = System.Text.Encoding.ASCII.GetBytes(atr_w)
+        System.IO.File.WriteAllBytes(filename, b)
+        Return True
+    End Function
+
+
+
+    Public Function EncodeFileWithXORNibbleCheckSum(ByVal sourcefilename As String, ByVal desfilename As String) As Byte()
+        Dim mylist As New List(Of Byte)
+        mylist.Clear()
+        Dim erase_bytes() As Byte
+        erase_bytes = File.ReadAllBytes(sourcefilename)
+        Dim tobeencode As Byte = Nothing
+        Dim checksum As Integer = Nothing
+        Dim str_return As String = Nothing
+        Dim bytes() As Byte
+        Dim i As Integer
+        Dim i1 As Integer
+        For i = 0 To erase_bytes.Length - 1
+            tobeencode = DoXORNibbleExchange(erase_bytes(i))
+            mylist.Add(tobeencode)
+            checksum += tobeencode
+            checksum = checksum Mod 256
+            i1 = i + 1
+            If i1 Mod 128 = 0 Then
+                mylist.Add(CByte(checksum))
+                checksum = 0
+            End If
+        Next
+        If i1 Mod 128 = 0 Then
+
+        Else
+            mylist.Add(CByte(checksum))
+        End If
+
+        ReDim bytes(mylist.Count - 1)
+        For j = 0 To mylist.Count - 1
+            bytes(j) = mylist(j)
+        Next
+
+        System.IO.File.WriteAllBytes(desfilename, bytes)
+        Return bytes
+    End Function
+
+    Public Function EncodeFileWithXORNibbleNoCheck(ByVal sourcefilename As String, ByVal desfilename As String) As Byte()
+        Dim mylist As New List(Of Byte)
+        mylist.Clear()
+        Dim erase_bytes() As Byte
+        erase_bytes = File.ReadAllBytes(sourcefilename)
+        Dim tobeencode As Byte = Nothing
+        Dim checksum As Integer = Nothing
+        Dim str_return As String = Nothing
+        Dim bytes() As Byte
+        Dim i As Integer
+        For i = 0 To erase_bytes.Length - 1
+            tobeencode = DoXORNibbleExchange(erase_bytes(i))
+            mylist.Add(tobeencode)
+            checksum += tobeencode
+            checksum = checksum Mod 256
+            Dim i1 As Integer = i + 1
+        Next
+        ReDim bytes(mylist.Count - 1)
+        For j = 0 To mylist.Count - 1
+            bytes(j) = mylist(j)
+        Next
+
+        System.IO.File.WriteAllBytes(desfilename, bytes)
+        Return bytes
+    End Function
+
+
+    Public Function EncodeFileWithXORNibbleCheckSum_String(ByVal sourcefilename As String, ByVal des As String) As String
+        Dim mylist As New List(Of Byte)
+        mylist.Clear()
+        Dim erase_bytes() As Byte
+        erase_bytes = File.ReadAllBytes(sourcefilename)
+        Dim tobeencode As Byte = Nothing
+        Dim checksum As Integer = Nothing
+        Dim str_return As String = Nothing
+        Dim bytes() As Byte
+        Dim i As Integer
+        Dim i1 As Integer
+        For i = 0 To erase_bytes.Length - 1
+            tobeencode = DoXORNibbleExchange(erase_bytes(i))
+            mylist.Add(tobeencode)
+            checksum += tobeencode
+            checksum = checksum Mod 256
+            i1 = i + 1
+            If i1 Mod 128 = 0 Then
+                mylist.Add(CByte(checksum))
+                checksum = 0
+            End If
+        Next
+        If i1 Mod 128 = 0 Then
+
+        Else
+            mylist.Add(CByte(checksum))
+        End If
+
+        ReDim bytes(mylist.Count - 1)
+        For j = 0 To mylist.Count - 1
+            bytes(j) = mylist(j)
+        Next
+
+        System.IO.File.WriteAllBytes(des, bytes)
+        System.Threading.Thread.Sleep(1000)
+        str_return = System.IO.File.ReadAllText(des, System.Text.Encoding.Default)
+        Return str_return
+    End Function
+
+    Public Function Decode_No_CheckSum_String(ByVal sourcefilename As String, ByVal des As String) As String
+        Dim mylist As New List(Of Byte)
+        mylist.Clear()
+        Dim erase_bytes() As Byte
+        erase_bytes = File.ReadAllBytes(sourcefilename)
+        Dim tobeencode As Byte = Nothing
+        Dim checksum As Integer = Nothing
+        Dim str_return As String = Nothing
+        Dim bytes() As Byte
+        Dim i As Integer
+        For i = 0 To erase_bytes.Length - 1
+            tobeencode = DoXORNibbleExchange(erase_bytes(i))
+            mylist.Add(tobeencode)
+            checksum += tobeencode
+            checksum = checksum Mod 256
+            Dim i1 As Integer = i + 1
+        Next
+        ReDim bytes(mylist.Count - 1)
+        For j = 0 To mylist.Count - 1
+            bytes(j) = mylist(j)
+        Next
+
+        System.IO.File.WriteAllBytes(des, bytes)
+        System.Threading.Thread.Sleep(1000)
+        str_return = System.IO.File.ReadAllText(des, System.Text.Encoding.Default)
+        Return str_return
+    End Function
+
+    Public Function Decode_With_CheckSum_String(ByVal sourcefilename As String, ByVal des As String, ByVal if_quit As Boolean) As String
+        Dim mylist As New List(Of Byte)
+        mylist.Clear()
+        Dim erase_bytes() As Byte
+        erase_bytes = File.ReadAllBytes(sourcefilename)
+        Dim tobeencode As Byte = Nothing
+        Dim checksum As Integer = Nothing
+        Dim str_return As String = Nothing
+        Dim bytes() As Byte
+        Dim i As Integer
+        Dim checksumin As Integer
+        For i = 0 To erase_bytes.Length - 1
+            checksumin = i + 1
+
+
+            If checksumin Mod 129 = 0 Then
+
+                '要檢查檢查碼
+                If Not (checksum = erase_bytes(i)) Then
+                    If if_quit Then
+                        '檢查碼失敗
+                    Else
+                        MsgBox(CStr(checksum) & "<>" & CStr(erase_bytes(i)))
+                    End If
+
+
+                Else
+                    '檢查碼成功
+                    checksum = 0
+                End If
+            Else
+                '一般檔案
+                tobeencode = DoXORNibbleExchange(erase_bytes(i))
+                mylist.Add(tobeencode)
+                checksum += tobeencode
+                checksum = checksum Mod 256
+            End If
+        Next
+
+        ReDim bytes(mylist.Count - 1)
+        For j = 0 To mylist.Count - 1
+            bytes(j) = mylist(j)
+        Next
+
+        System.IO.File.WriteAllBytes(des, bytes)
+        System.Threading.Thread.Sleep(1000)
+        str_return = System.IO.File.ReadAllText(des, System.Text.Encoding.Default)
+        Return str_return
+    End Function
+
+    Public Function OpenFile2(ByVal sourcefilename As String) As String
+        Dim cont_str As String = Nothing
+        cont_str = File.ReadAllText(sourcefilename, System.Text.Encoding.Default)
+        MsgBox(System.Text.Encoding.Default.ToString)
+        Return cont_str
+    End Function
+    Private Function XReadFileWithCheck(ByVal filename As String) As Boolean
+
+        Dim filer As New IO.StreamReader(filename)
+        Dim asc_wi As Byte
+        Dim asc_w As Byte
+        Dim count As Integer
+        Dim checksum As Integer
+        mylist.Clear()
+        checksum = 0
+        count = 0
+        While Not filer.EndOfStream
+            count += 1
+            asc_wi = filer.Read
+            If count Mod 129 = 0 Then
+                '先讀取checksum的數值
+                If checksum <> asc_wi Then
+                    filer.Close()
+                    Return False '檢核碼不相等
+                End If
+                checksum = 0
+            Else
+                '加入檢核碼
+                asc_w = checksum
+                checksum += asc_wi
+                checksum = checksum Mod 256
+                '非檢核碼，一般byte，加入到list
+                mylist.Add(asc_wi)
+            End If
+        End While
+        If count Mod 129 = 0 Then
+            filer.Close()
+            Return True '有檢核碼而且，檢核碼通過
+        Else
+            If asc_w = asc_wi Then
+                mylist.RemoveAt(mylist.Count - 1)
+            Else
+                filer.Close()
+                Return False '有檢核碼，而且，檢核碼不通過
+            End If
+        End If
+
+
+        filer.Close()
+
+
+        Return True
+
+    End Function
+
+    Private Function ReadFileWithCheck(ByVal filename As String, ByRef resultlist As List(Of Byte)) As Boolean
+        Dim asc_w As Byte
+        Dim count As Integer
+        Dim checksum As Integer
+
+        checksum = 0
+        Dim tsbytes() As Byte = File.ReadAllBytes(filename)
+        For i = 0 To tsbytes.Length - 1
+            count = i + 1
+
+            If count Mod 129 = 0 Then
+                '先讀取checksum的數值
+                If checksum <> tsbytes(i) Then
+                    Return False '檢核碼不相等
+                Else
+                    checksum = 0
+                    Continue For
+                End If
+
+            Else
+                '加入檢核碼
+                asc_w = checksum
+                checksum += tsbytes(i)
+                checksum = checksum Mod 256
+                '非檢核碼，一般byte，加入到list
+                mylist.Add(tsbytes(i))
+            End If
+
+
+        Next
+
+
+        If count Mod 129 = 0 Then
+
+            Return True '有檢核碼而且，檢核碼通過
+        Else
+            If asc_w = tsbytes(count - 1) Then
+                mylist.RemoveAt(mylist.Count - 1)
+                resultlist = mylist
+                Return True
+            Else
+                Return False '有檢核碼，而且，檢核碼不通過
+            End If
+        End If
+
+
+    End Function
+    Private Function ReadFileWithCheck(ByVal filename As String) As Boolean
+
+        Dim asc_w As Byte
+        Dim count As Integer
+        Dim checksum As Integer
+
+
+        checksum = 0
+        mylist.Clear()
+        Dim tsbytes() As Byte = File.ReadAllBytes(filename)
+        For i = 0 To tsbytes.Length - 1
+            count = i + 1
+
+            If count Mod 129 = 0 Then
+                '先讀取checksum的數值
+                If checksum <> tsbytes(i) Then
+                    MsgBox(CStr(checksum) & "," & CStr(tsbytes(i))) '檢核碼不相等
+                Else
+                    checksum = 0
+                    Continue For
+                End If
+
+            Else
+
+
+                '加入檢核碼
+                asc_w = checksum
+                checksum += tsbytes(i)
+                checksum = checksum Mod 256
+                '非檢核碼，一般byte，加入到list
+                mylist.Add(tsbytes(i))
+            End If
+
+
+        Next
+
+
+        If count Mod 129 = 0 Then
+            Return True
+        Else
+            mylist.RemoveAt(mylist.Count - 1)
+            Return True
+        End If
+
+
+    End Function
+
+    Private Function ReadFileWithCheck2(ByVal filename As String) As Boolean
+
+        Dim asc_w As Byte
+        Dim count As Integer
+        Dim checksum As Integer
+
+        checksum = 0
+        mylist.Clear()
+        Dim tsbytes As String = File.ReadAllText(filename)
+        For i = 0 To tsbytes.Length - 1
+            count = i + 1
+
+            If count Mod 129 = 0 Then
+                '先讀取checksum的數值
+                If checksum <> AscW(Mid(tsbytes, count, 1)) Then
+                    Return False '檢核碼不相等
+
+                Else
+                    checksum = 0
+                    Continue For
+                End If
+
+            Else
+
+
+                '加入檢核碼
+                asc_w = checksum
+                checksum += AscW(Mid(tsbytes, count, 1))
+                checksum = checksum Mod 256
+                '非檢核碼，一般byte，加入到list
+                mylist.Add(CByte(AscW(Mid(tsbytes, count, 1))))
+            End If
+
+
+        Next
+
+
+        If count Mod 129 = 0 Then
+
+            Return True '有檢核碼而且，檢核碼通過
+        Else
+            If asc_w = AscW(Mid(tsbytes, count, 1)) Then
+                mylist.RemoveAt(mylist.Count - 1)
+                Return True
+            Else
+                Return False '有檢核碼，而且，檢核碼不通過
+            End If
+
+        End If
+
+    End Function
+
+
+    Private Function ReadFileWithCheck__All_Pass(ByVal filename As String) As Boolean
+
+        Dim asc_w As Byte
+        Dim count As Integer
+        Dim checksum As Integer
+        Dim blnl_return As Boolean
+        checksum = 0
+        mylist.Clear()
+        Dim tsbytes As String = File.ReadAllText(filename)
+        For i = 0 To tsbytes.Length - 1
+            count = i + 1
+
+            If count Mod 129 = 0 Then
+                '先讀取checksum的數值
+                If checksum <> AscW(Mid(tsbytes, count, 1)) Then
+                    MsgBox(CStr(checksum) & "<>" & CStr(AscW(Mid(tsbytes, count, 1))))
+                Else
+                    checksum = 0
+                    Continue For
+                End If
+
+            Else
+
+
+                '加入檢核碼
+                asc_w = checksum
+                checksum += AscW(Mid(tsbytes, count, 1))
+                checksum = checksum Mod 256
+                '非檢核碼，一般byte，加入到list
+                mylist.Add(CByte(AscW(Mid(tsbytes, count, 1))))
+            End If
+
+
+        Next
+
+
+        If count Mod 129 = 0 Then
+            blnl_return = True
+            '有檢核碼而且，檢核碼通過
+        Else
+            If asc_w = AscW(Mid(tsbytes, count, 1)) Then
+                mylist.RemoveAt(mylist.Count - 1)
+                blnl_return = True
+
+            Else
+                MsgBox(CStr(asc_w) & "! =" & CStr(AscW(Mid(tsbytes, count, 1)))) '有檢核碼，而且，檢核碼不通過
+            End If
+
+        End If
+        Return blnl_return
+    End Function
+
+    Public Function DecodeFile(ByVal filename As String) As String
+
+        If ReadFileWithCheck(filename) Then
+            Return DoXORNibbleExchangeForAll()
+        Else
+            Return DoXORNibbleExchangeForAll()
+        End If
+
+
+    End Function
+    Public Function DecodeFile2(ByVal filename As String) As String
+        '成功輸出
+        If ReadFileWithCheck2(filename) Then
+            Return DoXORNibbleExchangeForAll()
+        Else
+            Return "Fail"
+        End If
+
+    End Function
+
+    Public Function DecodeFile(ByVal filename As String, ByVal decode_file As String) As String
+        '成功輸出
+        Dim decode_bytes() As Byte
+        If ReadFileWithCheck(filename) Then
+            decode_bytes = DoXORNibbleExchangeForAll_Byte()
+
+            File.WriteAllText(decode_file, DoXORNibbleExchangeForAll, System.Text.Encoding.Default)
+            Return DoXORNibbleExchangeForAll()
+        Else
+
+            Return "Fail"
+        End If
+
+    End Function
+
+End Class
