@@ -85,7 +85,7 @@ Public Class ClassDirectory
     ''' </summary>
     Public Function CheckAllFilesInDirectory(dir_list As List(Of String), ByRef errMsg As String) As Boolean
         For t = 0 To dir_list.Count - 1
-            Dim arrayx() As String = Split(dir_list(t), "\")
+            Dim arrayx() As String = Split(dir_list(t), Path.DirectorySeparatorChar)
             Dim dirname As String = arrayx(UBound(arrayx))
             'pattern yyyymmdd_hhmmss
             Dim errMsg_tmp As String = ""
@@ -173,7 +173,7 @@ Public Class ClassDirectory
     End Function
 
     Private Function Check_std_FIleInDir(dir As String, ByRef errMsg As String) As Boolean
-        Dim arrayx() As String = Split(dir, "\")
+        Dim arrayx() As String = Split(dir, Path.DirectorySeparatorChar)
         ' A trailing backslash on dir would leave dirname empty.
         Dim dirname As String = arrayx(UBound(arrayx))
         Dim arrayA() As String
@@ -183,7 +183,7 @@ Public Class ClassDirectory
         ' Searches subfolders too; names compare case-sensitively, so "s<name>.std" does not
         ' count.
         For Each file_path In My.Computer.FileSystem.GetFiles(dir, FileIO.SearchOption.SearchAllSubDirectories, "*.std")
-            arrayA = Split(file_path, "\")
+            arrayA = Split(file_path, Path.DirectorySeparatorChar)
             file_no_path = arrayA(UBound(arrayA))
             s.Add(file_no_path)
         Next
@@ -199,7 +199,7 @@ Public Class ClassDirectory
     Public Function CheckifVaildStdFile(file_full_name As String, ByRef errMsg As String) As Boolean
         Dim arrayA() As String
         Dim file_no_path As String, Dir_no_path As String
-        arrayA = Split(file_full_name, "\")
+        arrayA = Split(file_full_name, Path.DirectorySeparatorChar)
         ' Expects exactly drive\folder\file: UBound 1 means the file sits at the drive root, more
         ' than 2 means deeper nesting.
         If UBound(arrayA) = 1 Then 'file located in root directory

@@ -23,7 +23,7 @@ Public Class ClassFileConvert
         Dim a(mylist.Count - 1) As Byte
         Dim str_return As String
         For i As Integer = 0 To mylist.Count - 1
-            a(i) = mylist(i)
+            a(i) = DoXORNibbleExchange(mylist(i))
         Next
         str_return = myed.GetString(a)
         Return str_return
@@ -32,7 +32,7 @@ Public Class ClassFileConvert
         Dim a(mylist.Count - 1) As Byte
         Dim str_return As String = Nothing
         For i As Integer = 0 To mylist.Count - 1
-            a(i) = mylist(i)
+            a(i) = DoXORNibbleExchange(mylist(i))
         Next
         Return a
     End Function

@@ -166,7 +166,7 @@ Partial Class Form3
         Me.ContentTextBox.Multiline = True
         Me.ContentTextBox.Name = "ContentTextBox"
         Me.ContentTextBox.ReadOnly = True
-        Me.ContentTextBox.ScrollBars = System.Windows.Forms.ScrollBars.Both
+        Me.ContentTextBox.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.ContentTextBox.Size = New System.Drawing.Size(640, 338)
         Me.ContentTextBox.TabIndex = 13
         '

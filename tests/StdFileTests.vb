@@ -1,0 +1,44 @@
+Public Class StdFileTests
+
+    Dim mydecoder As New ClassDecoder
+    Dim myconvert As New ClassFileConvert
+    ' 300 bytes: two full blocks of 128 and a partial one of 44.
+    Dim plain As String = String.Join("", Enumerable.Repeat("0123456789 std line ", 15))
+
+    Private Function TempFile(Optional content As String = Nothing) As String
+        Dim name As String = Path.GetTempFileName()
+        If content IsNot Nothing Then File.WriteAllText(name, content)
+        Return name
+    End Function
+
+    <Fact>
+    Public Sub EncodedWithCheckSumComesBackAsTextAndHexAndFailsWhenDamaged()
+        Dim std As String = TempFile()
+        myconvert.EncodeFileWithXORNibbleCheckSum(TempFile(plain), std)
+        Assert.Equal(303, New FileInfo(std).Length)
+        Assert.Equal(plain, mydecoder.Decode_With_CheckSum_String(std, True, False))
+        Assert.Equal(BitConverter.ToString(System.Text.Encoding.ASCII.GetBytes(plain)).Replace("-", ""),
+                     mydecoder.Decode_With_CheckSum_Byte(std, True, False))
+        Dim des As String = TempFile()
+        Assert.Equal(plain, mydecoder.Decode_With_CheckSum_String(std, des, True))
+        Assert.Equal(plain, File.ReadAllText(des))
+        Assert.Equal(plain, myconvert.DecodeFile(std))
+
+        Dim bytes() As Byte = File.ReadAllBytes(std)
+        bytes(5) = bytes(5) Xor CByte(1)
+        File.WriteAllBytes(std, bytes)
+        Assert.Equal("File Failure !", mydecoder.Decode_With_CheckSum_String(std, True, False))
+        Assert.Equal("File Failure !", mydecoder.Decode_With_CheckSum_Byte(std, True, False))
+    End Sub
+
+    <Fact>
+    Public Sub EncodedWithoutCheckSumComesBack()
+        Dim std As String = TempFile()
+        myconvert.EncodeFileWithXORNibbleNoCheck(TempFile(plain), std)
+        Assert.Equal(300, New FileInfo(std).Length)
+        Assert.Equal(plain, mydecoder.Decode_No_CheckSum_String(std))
+        Dim des As String = TempFile()
+        Assert.Equal(plain, mydecoder.Decode_No_CheckSum_String(std, des))
+        Assert.Equal(plain, File.ReadAllText(des))
+    End Sub
+End Class
