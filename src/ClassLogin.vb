@@ -159,7 +159,14 @@ Public Class ClassLogin
     End Function
 
     Public Function ChangePassWord(ByVal user As String, ByVal password As String) As String
+        For i As Integer = 0 To userList.Count - 1
+            If userList(i) = user Then
+                passList(i) = password
+                Return True
+            End If
+        Next
 
+        Return False
     End Function
     Public Function SaveUserPass() As Boolean
         Dim str_all As String

@@ -3,9 +3,17 @@ Public Class Form3
     Dim mydir As New ClassDirectory
     Dim mydecoder As New ClassDecoder
     Dim myconvert As New ClassFileConvert
+    Dim mylog As New ClassLogin
 
     Private Sub Form3_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = " File Transfer  ( User : " & loginName & " )"
+
+        ' Only the admin sees and manages the accounts.
+        AccountsGroupBox.Visible = (loginName = "admin")
+        If loginName = "admin" Then
+            mylog.OpenUserPass(UserListBox, PassListBox, UserComboBox)
+            AdminPassTextBox.Text = mylog.GetAdminPass()
+        End If
     End Sub
 
     ' Check button
@@ -62,5 +70,32 @@ Public Class Form3
         Else
             myconvert.EncodeFileWithXORNibbleNoCheck(FileTextBox.Text, SaveFileDialog1.FileName)
         End If
+    End Sub
+
+    ' Add button
+    Private Sub AddButton_Click(sender As Object, e As EventArgs) Handles AddButton.Click
+        mylog.AddUser(UserTextBox.Text, PassTextBox.Text, UserListBox, PassListBox, UserComboBox)
+    End Sub
+
+    ' Delete button
+    Private Sub DeleteButton_Click(sender As Object, e As EventArgs) Handles DeleteButton.Click
+        mylog.DeleteUser(UserListBox.SelectedIndex, UserListBox, PassListBox, UserComboBox)
+    End Sub
+
+    ' Change Password button: the combo box holds the users in the order of the password list.
+    Private Sub ChangePassButton_Click(sender As Object, e As EventArgs) Handles ChangePassButton.Click
+        If mylog.ChangePassWord(UserComboBox.Text, PassTextBox.Text) Then
+            PassListBox.Items(UserComboBox.SelectedIndex) = PassTextBox.Text
+        End If
+    End Sub
+
+    ' Save Users button
+    Private Sub SaveUsersButton_Click(sender As Object, e As EventArgs) Handles SaveUsersButton.Click
+        mylog.SaveUserPass()
+    End Sub
+
+    ' Save Admin button
+    Private Sub SaveAdminButton_Click(sender As Object, e As EventArgs) Handles SaveAdminButton.Click
+        mylog.SaveAdminPass(AdminPassTextBox.Text)
     End Sub
 End Class

@@ -16,6 +16,8 @@ Public Class LoginForm1
                 Exit Sub
             End If
         Else
+            ' Reads ubin again, so accounts saved since Load take effect at once.
+            mylog.OpenUserPass()
             ret = mylog.CheckUserPass(UsernameTextBox.Text, PasswordTextBox.Text)
             If ret = True Then
                 ' Must run before the text box is cleared below, or the name would be lost.
