@@ -122,12 +122,13 @@ Public Class ClassDecoder
             If cut Mod 129 = 0 Then
                 If tempcheck <> byteArray(k) Then
                     If if_quit Then
+                        Return "File Failure !"
                     Else
                         MsgBox(tempcheck & "<>" & byteArray(k) & "for k=" & cut)
+                        tempcheck = 0
                     End If
 
                 Else
-                    ' The running sum restarts only after a matching checksum.
                     tempcheck = 0
 
                 End If
@@ -300,6 +301,7 @@ Public Class ClassDecoder
         Else
             If pretempcheck <> byteArray(cut - 1) Then
                 If if_quit Then
+                    Return "File Failure !"
                 Else
                     If if_show_msg Then MsgBox(pretempcheck & "<>" & byteArray(cut - 1) & "in k=" & cut)
                     s.RemoveAt(s.Count - 1)

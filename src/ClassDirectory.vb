@@ -122,9 +122,7 @@ Public Class ClassDirectory
         s.Clear()
         For Each fname In My.Computer.FileSystem.GetFiles(driver, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
             fi = New FileInfo(fname)
-            ' Compares the whole attribute set, so only files that are exactly System or exactly
-            ' Hidden match; a hidden file that also has Archive set is not listed.
-            If fi.Attributes = FileAttributes.System Or fi.Attributes = FileAttributes.Hidden Then
+            If fi.Attributes.HasFlag(FileAttributes.System) Or fi.Attributes.HasFlag(FileAttributes.Hidden) Then
                 s.Add(fname)
             End If
 

@@ -187,6 +187,7 @@ Public Class ClassFileConvert
         Dim bytes() As Byte
         Dim i As Integer
         Dim checksumin As Integer
+        Dim asc_w As Byte
         For i = 0 To erase_bytes.Length - 1
             checksumin = i + 1
 
@@ -197,8 +198,10 @@ Public Class ClassFileConvert
                 If Not (checksum = erase_bytes(i)) Then
                     If if_quit Then
                         '檢查碼失敗
+                        Return "Fail"
                     Else
                         MsgBox(CStr(checksum) & "<>" & CStr(erase_bytes(i)))
+                        checksum = 0
                     End If
 
 
@@ -210,10 +213,16 @@ Public Class ClassFileConvert
                 '一般檔案
                 tobeencode = DoXORNibbleExchange(erase_bytes(i))
                 mylist.Add(tobeencode)
-                checksum += tobeencode
+                asc_w = checksum
+                checksum += erase_bytes(i)
                 checksum = checksum Mod 256
             End If
         Next
+        '最後一個不滿128的區塊，最後一個byte是檢查碼
+        If checksumin Mod 129 <> 0 Then
+            If asc_w <> erase_bytes(checksumin - 1) And if_quit Then Return "Fail"
+            mylist.RemoveAt(mylist.Count - 1)
+        End If
 
         ReDim bytes(mylist.Count - 1)
         For j = 0 To mylist.Count - 1
@@ -333,7 +342,7 @@ Public Class ClassFileConvert
         Dim asc_w As Byte
         Dim count As Integer
         Dim checksum As Integer
-
+        Dim blnl_return As Boolean = True
 
         checksum = 0
         mylist.Clear()
@@ -345,6 +354,8 @@ Public Class ClassFileConvert
                 '先讀取checksum的數值
                 If checksum <> tsbytes(i) Then
                     MsgBox(CStr(checksum) & "," & CStr(tsbytes(i))) '檢核碼不相等
+                    checksum = 0
+                    blnl_return = False
                 Else
                     checksum = 0
                     Continue For
@@ -366,10 +377,11 @@ Public Class ClassFileConvert
 
 
         If count Mod 129 = 0 Then
-            Return True
+            Return blnl_return
         Else
+            If asc_w <> tsbytes(count - 1) Then blnl_return = False
             mylist.RemoveAt(mylist.Count - 1)
-            Return True
+            Return blnl_return
         End If
 
 
@@ -383,7 +395,7 @@ Public Class ClassFileConvert
 
         checksum = 0
         mylist.Clear()
-        Dim tsbytes As String = File.ReadAllText(filename)
+        Dim tsbytes As String = System.Text.Encoding.GetEncoding("ISO-8859-1").GetString(File.ReadAllBytes(filename))
         For i = 0 To tsbytes.Length - 1
             count = i + 1
 
@@ -506,7 +518,7 @@ Public Class ClassFileConvert
         If ReadFileWithCheck(filename) Then
             decode_bytes = DoXORNibbleExchangeForAll_Byte()
 
-            File.WriteAllText(decode_file, DoXORNibbleExchangeForAll, System.Text.Encoding.Default)
+            File.WriteAllBytes(decode_file, decode_bytes)
             Return DoXORNibbleExchangeForAll()
         Else
 

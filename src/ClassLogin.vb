@@ -36,7 +36,7 @@ Public Class ClassLogin
         Dim stream_read As New StreamReader(adminPassfilename)
         Dim str_line As String
         Dim str_toencode As String
-        str_line = stream_read.ReadLine
+        str_line = Split(Replace(stream_read.ReadToEnd, vbCrLf, vbLf), vbLf)(0)
         str_toencode = DoXORNibbleExchangeForAll(str_line)
         stream_read.Close()
         Return str_toencode
@@ -46,7 +46,7 @@ Public Class ClassLogin
         Dim stream_r As New StreamReader(adminPassfilename)
         Dim str_toComp As String
         str_toComp = DoXORNibbleExchangeForAll(inputPass)
-        If stream_r.ReadLine = str_toComp Then
+        If Split(Replace(stream_r.ReadToEnd, vbCrLf, vbLf), vbLf)(0) = str_toComp Then
 
             stream_r.Close()
             Return True
@@ -63,6 +63,7 @@ Public Class ClassLogin
         fileinfo.Attributes = FileAttributes.Normal
         Threading.Thread.Sleep(200)
         Dim stream_w As New StreamWriter(adminPassfilename)
+        stream_w.NewLine = vbCrLf
         Dim str_toencode As String
         str_toencode = DoXORNibbleExchangeForAll(adminPass)
         stream_w.WriteLine(str_toencode)
@@ -79,14 +80,15 @@ Public Class ClassLogin
         Dim stream_r As New StreamReader(userPassfilename)
         userList.Clear()
         passList.Clear()
-        Do Until stream_r.EndOfStream
+        ' Lines end in CR LF or LF; a lone CR is an encoded "z", not a line end.
+        For Each str_line In Split(Replace(stream_r.ReadToEnd, vbCrLf, vbLf), vbLf)
+            If str_line = "" Then Continue For
             str_all = ""
-            str_line = (stream_r.ReadLine)
             str_all = DoXORNibbleExchangeForAll(str_line)
-            str_line_array = Split(str_all, ",")
+            str_line_array = Split(str_all, ",", 2)
             userList.Add(str_line_array(0))
             passList.Add(str_line_array(1))
-        Loop
+        Next
 
         stream_r.Close()
         Return True
@@ -102,18 +104,18 @@ Public Class ClassLogin
         user_listbox.Items.Clear()
         pass_listbox.Items.Clear()
         user_combo.Items.Clear()
-        Do Until stream_r.EndOfStream
+        For Each str_line In Split(Replace(stream_r.ReadToEnd, vbCrLf, vbLf), vbLf)
+            If str_line = "" Then Continue For
             str_all = ""
-            str_line = (stream_r.ReadLine)
             str_all = DoXORNibbleExchangeForAll(str_line)
-            str_line_array = Split(str_all, ",")
+            str_line_array = Split(str_all, ",", 2)
             userList.Add(str_line_array(0))
             passList.Add(str_line_array(1))
             user_listbox.Items.Add(str_line_array(0))
             pass_listbox.Items.Add(str_line_array(1))
             user_combo.Items.Add(str_line_array(0))
-        Loop
-        user_combo.SelectedIndex = 0
+        Next
+        If user_combo.Items.Count > 0 Then user_combo.SelectedIndex = 0
         stream_r.Close()
         Return True
     End Function
@@ -171,6 +173,7 @@ Public Class ClassLogin
     Public Function SaveUserPass() As Boolean
         Dim str_all As String
         Dim stream_w As New StreamWriter(userPassfilename)
+        stream_w.NewLine = vbCrLf
         For i As Integer = 0 To userList.Count - 1
             str_all = userList(i) & "," & passList(i)
             stream_w.WriteLine(DoXORNibbleExchangeForAll(str_all))

@@ -18,10 +18,12 @@ Public Class AccountTests
         mylog.OpenUserPass(users, passes, combo)
         mylog.AddUser("anna", "pa1", users, passes, combo)
         mylog.AddUser("ben", "pb1", users, passes, combo)
+        ' A "z" is encoded as a carriage return; a password may hold a comma.
+        mylog.AddUser("liza", "z,z", users, passes, combo)
         Assert.Equal("True", mylog.ChangePassWord("anna", "pa2"))
         Assert.Equal("False", mylog.ChangePassWord("nobody", "pn"))
         mylog.DeleteUser(users.Items.IndexOf("user"), users, passes, combo)
-        Assert.Equal({"anna", "ben"}, combo.Items.Cast(Of String)())
+        Assert.Equal({"anna", "ben", "liza"}, combo.Items.Cast(Of String)())
         mylog.SaveUserPass()
 
         Dim login As New ClassLogin
@@ -30,14 +32,24 @@ Public Class AccountTests
         Assert.False(login.CheckUserPass("anna", "pa1"))
         Assert.True(login.CheckUserPass("ben", "pb1"))
         Assert.False(login.CheckUserPass("user", "user"))
+        Assert.True(login.CheckUserPass("liza", "z,z"))
+
+        ' With every user deleted and saved, the admin's lists open empty.
+        Do While users.Items.Count > 0
+            mylog.DeleteUser(0, users, passes, combo)
+        Loop
+        mylog.SaveUserPass()
+        Call New ClassLogin().OpenUserPass(users, passes, combo)
+        Assert.Empty(combo.Items)
     End Sub
 
     <Fact>
     Public Sub SavedAdminPasswordReplacesTheOld()
         Dim mylog As New ClassLogin
         Assert.Equal("admin", mylog.GetAdminPass())
-        mylog.SaveAdminPass("n3w")
-        Assert.True(mylog.CheckAdminPass("n3w"))
+        mylog.SaveAdminPass("pizza")
+        Assert.Equal("pizza", mylog.GetAdminPass())
+        Assert.True(mylog.CheckAdminPass("pizza"))
         Assert.False(mylog.CheckAdminPass("admin"))
     End Sub
 End Class

@@ -42,6 +42,7 @@ Public Class DriveTests
         For Each f In mydir.ShowAllFilename(drive)
             Assert.True(New FileInfo(f).IsReadOnly, f)
         Next
+        Assert.Equal(hidden, mydir.ShowHiddenFilename(drive))
     End Sub
 
     <Fact>

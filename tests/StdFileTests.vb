@@ -23,8 +23,36 @@ Public Class StdFileTests
         Assert.Equal(plain, mydecoder.Decode_With_CheckSum_String(std, des, True))
         Assert.Equal(plain, File.ReadAllText(des))
         Assert.Equal(plain, myconvert.DecodeFile(std))
+        Assert.Equal(plain, myconvert.DecodeFile2(std))
+        Assert.Equal(plain, myconvert.Decode_With_CheckSum_String(std, des, True))
 
+        ' DecodeFile saves every decoded byte as it was, also those above &H7F.
+        Dim raw() As Byte = {&H41, &HE9, &H0, &H42}
+        Dim rawstd As String = TempFile()
+        File.WriteAllBytes(des, raw)
+        myconvert.EncodeFileWithXORNibbleCheckSum(des, rawstd)
+        myconvert.DecodeFile(rawstd, des)
+        Assert.Equal(raw, File.ReadAllBytes(des))
+
+        ' The last byte is the checksum of the partial last block.
         Dim bytes() As Byte = File.ReadAllBytes(std)
+        Dim last As String = TempFile()
+        bytes(302) = bytes(302) Xor CByte(1)
+        File.WriteAllBytes(last, bytes)
+        Assert.Equal("File Failure !", mydecoder.Decode_With_CheckSum_Byte(last, True, False))
+        Assert.Equal("Fail", myconvert.Decode_With_CheckSum_String(last, des, True))
+        Assert.Equal("Fail", myconvert.DecodeFile(last, des))
+
+        ' Two full blocks and no partial one: a damage shows only at its block's checksum.
+        Dim full As String = TempFile()
+        myconvert.EncodeFileWithXORNibbleCheckSum(TempFile(plain.Substring(0, 256)), full)
+        bytes = File.ReadAllBytes(full)
+        bytes(5) = bytes(5) Xor CByte(1)
+        File.WriteAllBytes(full, bytes)
+        Assert.Equal("File Failure !", mydecoder.Decode_With_CheckSum_String(full, des, True))
+        Assert.Equal("Fail", myconvert.Decode_With_CheckSum_String(full, des, True))
+
+        bytes = File.ReadAllBytes(std)
         bytes(5) = bytes(5) Xor CByte(1)
         File.WriteAllBytes(std, bytes)
         Assert.Equal("File Failure !", mydecoder.Decode_With_CheckSum_String(std, True, False))
