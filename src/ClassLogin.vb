@@ -32,11 +32,16 @@ Public Class ClassLogin
 
     End Function
 
+    ' Lines end in CR LF or LF; a lone CR is an encoded "z", not a line end.
+    Private Function ReadLines(ByVal stream_r As StreamReader) As String()
+        Return Split(Replace(stream_r.ReadToEnd, vbCrLf, vbLf), vbLf)
+    End Function
+
     Public Function GetAdminPass() As String
         Dim stream_read As New StreamReader(adminPassfilename)
         Dim str_line As String
         Dim str_toencode As String
-        str_line = Split(Replace(stream_read.ReadToEnd, vbCrLf, vbLf), vbLf)(0)
+        str_line = ReadLines(stream_read)(0)
         str_toencode = DoXORNibbleExchangeForAll(str_line)
         stream_read.Close()
         Return str_toencode
@@ -46,7 +51,7 @@ Public Class ClassLogin
         Dim stream_r As New StreamReader(adminPassfilename)
         Dim str_toComp As String
         str_toComp = DoXORNibbleExchangeForAll(inputPass)
-        If Split(Replace(stream_r.ReadToEnd, vbCrLf, vbLf), vbLf)(0) = str_toComp Then
+        If ReadLines(stream_r)(0) = str_toComp Then
 
             stream_r.Close()
             Return True
@@ -80,8 +85,7 @@ Public Class ClassLogin
         Dim stream_r As New StreamReader(userPassfilename)
         userList.Clear()
         passList.Clear()
-        ' Lines end in CR LF or LF; a lone CR is an encoded "z", not a line end.
-        For Each str_line In Split(Replace(stream_r.ReadToEnd, vbCrLf, vbLf), vbLf)
+        For Each str_line In ReadLines(stream_r)
             If str_line = "" Then Continue For
             str_all = ""
             str_all = DoXORNibbleExchangeForAll(str_line)
@@ -104,7 +108,7 @@ Public Class ClassLogin
         user_listbox.Items.Clear()
         pass_listbox.Items.Clear()
         user_combo.Items.Clear()
-        For Each str_line In Split(Replace(stream_r.ReadToEnd, vbCrLf, vbLf), vbLf)
+        For Each str_line In ReadLines(stream_r)
             If str_line = "" Then Continue For
             str_all = ""
             str_all = DoXORNibbleExchangeForAll(str_line)

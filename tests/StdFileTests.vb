@@ -11,6 +11,15 @@ Public Class StdFileTests
         Return name
     End Function
 
+    ' A copy of the file with the byte at index changed.
+    Private Function Damaged(std As String, index As Integer) As String
+        Dim bytes() As Byte = File.ReadAllBytes(std)
+        bytes(index) = bytes(index) Xor CByte(1)
+        Dim name As String = TempFile()
+        File.WriteAllBytes(name, bytes)
+        Return name
+    End Function
+
     <Fact>
     Public Sub EncodedWithCheckSumComesBackAsTextAndHexAndFailsWhenDamaged()
         Dim std As String = TempFile()
@@ -35,10 +44,7 @@ Public Class StdFileTests
         Assert.Equal(raw, File.ReadAllBytes(des))
 
         ' The last byte is the checksum of the partial last block.
-        Dim bytes() As Byte = File.ReadAllBytes(std)
-        Dim last As String = TempFile()
-        bytes(302) = bytes(302) Xor CByte(1)
-        File.WriteAllBytes(last, bytes)
+        Dim last As String = Damaged(std, 302)
         Assert.Equal("File Failure !", mydecoder.Decode_With_CheckSum_Byte(last, True, False))
         Assert.Equal("Fail", myconvert.Decode_With_CheckSum_String(last, des, True))
         Assert.Equal("Fail", myconvert.DecodeFile(last, des))
@@ -46,15 +52,11 @@ Public Class StdFileTests
         ' Two full blocks and no partial one: a damage shows only at its block's checksum.
         Dim full As String = TempFile()
         myconvert.EncodeFileWithXORNibbleCheckSum(TempFile(plain.Substring(0, 256)), full)
-        bytes = File.ReadAllBytes(full)
-        bytes(5) = bytes(5) Xor CByte(1)
-        File.WriteAllBytes(full, bytes)
+        full = Damaged(full, 5)
         Assert.Equal("File Failure !", mydecoder.Decode_With_CheckSum_String(full, des, True))
         Assert.Equal("Fail", myconvert.Decode_With_CheckSum_String(full, des, True))
 
-        bytes = File.ReadAllBytes(std)
-        bytes(5) = bytes(5) Xor CByte(1)
-        File.WriteAllBytes(std, bytes)
+        std = Damaged(std, 5)
         Assert.Equal("File Failure !", mydecoder.Decode_With_CheckSum_String(std, True, False))
         Assert.Equal("File Failure !", mydecoder.Decode_With_CheckSum_Byte(std, True, False))
     End Sub
