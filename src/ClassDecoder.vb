@@ -18,7 +18,7 @@ Public Class ClassDecoder
 
 
     Private Function DoXOR(ch As Byte) As Byte
-        Return CByte(ch Xor key)
+        Return ch Xor key
     End Function
 
     Private Function DoXORNibbleExchange(ch As Byte) As Byte
@@ -38,16 +38,11 @@ Public Class ClassDecoder
         s.Clear()
         byteArray = File.ReadAllBytes(sourcefilename)
         Dim tempbyte As Byte = 0
-        Dim tempcheck As Integer = 0
         Dim k As Integer
         Dim SetString As String = Nothing
-        Dim cut As Integer
         For k = 0 To byteArray.Length - 1
             tempbyte = DoXORNibbleExchange(byteArray(k))
             s.Add(tempbyte)
-            tempcheck = tempcheck + tempbyte
-            tempcheck = tempcheck Mod 256
-            cut = k + 1
         Next
         ' An upper bound of s.Count - 1 gives a zero-length array when nothing was read.
         Dim SetByteToRead(s.Count - 1) As Byte
@@ -75,26 +70,20 @@ Public Class ClassDecoder
         byteArray = File.ReadAllBytes(sourcefilename)
 
         Dim tempbyte As Byte = 0
-        Dim tempcheck As Integer = 0
         Dim k As Integer
         Dim SetString As String = Nothing
-        Dim cut As Integer
         For k = 0 To byteArray.Length - 1
             tempbyte = DoXORNibbleExchange(byteArray(k))
             s.Add(tempbyte)
-            tempcheck = tempcheck + tempbyte
-            tempcheck = tempcheck Mod 256
-            cut = k + 1
         Next
         Dim SetByteToRead(s.Count - 1) As Byte
-        Dim utf8 As Encoding = Encoding.Default
         Dim p As Integer
         For p = 0 To s.Count - 1
 
             SetByteToRead(p) = s.Item(p)
 
         Next
-        SetString = utf8.GetString(SetByteToRead)
+        SetString = Encoding.Default.GetString(SetByteToRead)
 
         Return SetString
     End Function
@@ -242,14 +231,13 @@ Public Class ClassDecoder
             End If
         End If
         Dim SetByteToRead(s.Count - 1) As Byte
-        Dim utf8 As Encoding = Encoding.Default
         Dim p As Integer
         For p = 0 To s.Count - 1
 
             SetByteToRead(p) = s.Item(p)
 
         Next
-        SetString = utf8.GetString(SetByteToRead)
+        SetString = Encoding.Default.GetString(SetByteToRead)
 
         Return SetString
     End Function
