@@ -2,7 +2,7 @@ Imports System.IO
 
 Public Class ClassFileConvert
     Dim mylist As New List(Of Byte)
-    Dim key As Byte = CByte(&HAA)
+    Dim key As Byte = &HAA
 
 
     Private Function DoXOR(ByVal ch As Byte) As Byte
@@ -11,7 +11,7 @@ Public Class ClassFileConvert
 
 
     Private Function DONibbleExchange(ByVal ch As Byte) As Byte
-        Return CByte((((ch And &HF0) >> 4) + ((ch And &HF) << 4)))
+        Return ((ch And &HF0) >> 4) + ((ch And &HF) << 4)
     End Function
 
     Private Function DoXORNibbleExchange(ByVal ch As Byte) As Byte
@@ -19,18 +19,14 @@ Public Class ClassFileConvert
     End Function
 
     Private Function DoXORNibbleExchangeForAll() As String
-        Dim myed As System.Text.Encoding = System.Text.Encoding.GetEncoding("IBM437")
         Dim a(mylist.Count - 1) As Byte
-        Dim str_return As String
         For i As Integer = 0 To mylist.Count - 1
             a(i) = DoXORNibbleExchange(mylist(i))
         Next
-        str_return = myed.GetString(a)
-        Return str_return
+        Return System.Text.Encoding.GetEncoding("IBM437").GetString(a)
     End Function
     Private Function DoXORNibbleExchangeForAll_Byte() As Byte()
         Dim a(mylist.Count - 1) As Byte
-        Dim str_return As String = Nothing
         For i As Integer = 0 To mylist.Count - 1
             a(i) = DoXORNibbleExchange(mylist(i))
         Next
@@ -48,16 +44,15 @@ Public Class ClassFileConvert
     Public Function EncodeFileWithXORNibbleCheckSum(ByVal sourcefilename As String, ByVal desfilename As String) As Byte()
         Dim mylist As New List(Of Byte)
         mylist.Clear()
-        Dim erase_bytes() As Byte
-        erase_bytes = File.ReadAllBytes(sourcefilename)
+        Dim source_bytes() As Byte
+        source_bytes = File.ReadAllBytes(sourcefilename)
         Dim tobeencode As Byte = Nothing
         Dim checksum As Integer = Nothing
-        Dim str_return As String = Nothing
         Dim bytes() As Byte
         Dim i As Integer
         Dim i1 As Integer
-        For i = 0 To erase_bytes.Length - 1
-            tobeencode = DoXORNibbleExchange(erase_bytes(i))
+        For i = 0 To source_bytes.Length - 1
+            tobeencode = DoXORNibbleExchange(source_bytes(i))
             mylist.Add(tobeencode)
             checksum += tobeencode
             checksum = checksum Mod 256
@@ -85,19 +80,14 @@ Public Class ClassFileConvert
     Public Function EncodeFileWithXORNibbleNoCheck(ByVal sourcefilename As String, ByVal desfilename As String) As Byte()
         Dim mylist As New List(Of Byte)
         mylist.Clear()
-        Dim erase_bytes() As Byte
-        erase_bytes = File.ReadAllBytes(sourcefilename)
+        Dim source_bytes() As Byte
+        source_bytes = File.ReadAllBytes(sourcefilename)
         Dim tobeencode As Byte = Nothing
-        Dim checksum As Integer = Nothing
-        Dim str_return As String = Nothing
         Dim bytes() As Byte
         Dim i As Integer
-        For i = 0 To erase_bytes.Length - 1
-            tobeencode = DoXORNibbleExchange(erase_bytes(i))
+        For i = 0 To source_bytes.Length - 1
+            tobeencode = DoXORNibbleExchange(source_bytes(i))
             mylist.Add(tobeencode)
-            checksum += tobeencode
-            checksum = checksum Mod 256
-            Dim i1 As Integer = i + 1
         Next
         ReDim bytes(mylist.Count - 1)
         For j = 0 To mylist.Count - 1
@@ -112,16 +102,16 @@ Public Class ClassFileConvert
     Public Function EncodeFileWithXORNibbleCheckSum_String(ByVal sourcefilename As String, ByVal des As String) As String
         Dim mylist As New List(Of Byte)
         mylist.Clear()
-        Dim erase_bytes() As Byte
-        erase_bytes = File.ReadAllBytes(sourcefilename)
+        Dim source_bytes() As Byte
+        source_bytes = File.ReadAllBytes(sourcefilename)
         Dim tobeencode As Byte = Nothing
         Dim checksum As Integer = Nothing
         Dim str_return As String = Nothing
         Dim bytes() As Byte
         Dim i As Integer
         Dim i1 As Integer
-        For i = 0 To erase_bytes.Length - 1
-            tobeencode = DoXORNibbleExchange(erase_bytes(i))
+        For i = 0 To source_bytes.Length - 1
+            tobeencode = DoXORNibbleExchange(source_bytes(i))
             mylist.Add(tobeencode)
             checksum += tobeencode
             checksum = checksum Mod 256
@@ -151,19 +141,15 @@ Public Class ClassFileConvert
     Public Function Decode_No_CheckSum_String(ByVal sourcefilename As String, ByVal des As String) As String
         Dim mylist As New List(Of Byte)
         mylist.Clear()
-        Dim erase_bytes() As Byte
-        erase_bytes = File.ReadAllBytes(sourcefilename)
+        Dim source_bytes() As Byte
+        source_bytes = File.ReadAllBytes(sourcefilename)
         Dim tobeencode As Byte = Nothing
-        Dim checksum As Integer = Nothing
         Dim str_return As String = Nothing
         Dim bytes() As Byte
         Dim i As Integer
-        For i = 0 To erase_bytes.Length - 1
-            tobeencode = DoXORNibbleExchange(erase_bytes(i))
+        For i = 0 To source_bytes.Length - 1
+            tobeencode = DoXORNibbleExchange(source_bytes(i))
             mylist.Add(tobeencode)
-            checksum += tobeencode
-            checksum = checksum Mod 256
-            Dim i1 As Integer = i + 1
         Next
         ReDim bytes(mylist.Count - 1)
         For j = 0 To mylist.Count - 1
@@ -179,28 +165,28 @@ Public Class ClassFileConvert
     Public Function Decode_With_CheckSum_String(ByVal sourcefilename As String, ByVal des As String, ByVal if_quit As Boolean) As String
         Dim mylist As New List(Of Byte)
         mylist.Clear()
-        Dim erase_bytes() As Byte
-        erase_bytes = File.ReadAllBytes(sourcefilename)
+        Dim source_bytes() As Byte
+        source_bytes = File.ReadAllBytes(sourcefilename)
         Dim tobeencode As Byte = Nothing
         Dim checksum As Integer = Nothing
         Dim str_return As String = Nothing
         Dim bytes() As Byte
         Dim i As Integer
-        Dim checksumin As Integer
+        Dim count As Integer
         Dim asc_w As Byte
-        For i = 0 To erase_bytes.Length - 1
-            checksumin = i + 1
+        For i = 0 To source_bytes.Length - 1
+            count = i + 1
 
 
-            If checksumin Mod 129 = 0 Then
+            If count Mod 129 = 0 Then
 
                 '要檢查檢查碼
-                If Not (checksum = erase_bytes(i)) Then
+                If Not (checksum = source_bytes(i)) Then
                     If if_quit Then
                         '檢查碼失敗
                         Return "Fail"
                     Else
-                        MsgBox(CStr(checksum) & "<>" & CStr(erase_bytes(i)))
+                        MsgBox(CStr(checksum) & "<>" & CStr(source_bytes(i)))
                         checksum = 0
                     End If
 
@@ -211,16 +197,16 @@ Public Class ClassFileConvert
                 End If
             Else
                 '一般檔案
-                tobeencode = DoXORNibbleExchange(erase_bytes(i))
+                tobeencode = DoXORNibbleExchange(source_bytes(i))
                 mylist.Add(tobeencode)
                 asc_w = checksum
-                checksum += erase_bytes(i)
+                checksum += source_bytes(i)
                 checksum = checksum Mod 256
             End If
         Next
         '最後一個不滿128的區塊，最後一個byte是檢查碼
-        If checksumin Mod 129 <> 0 Then
-            If asc_w <> erase_bytes(checksumin - 1) And if_quit Then Return "Fail"
+        If count Mod 129 <> 0 Then
+            If asc_w <> source_bytes(count - 1) And if_quit Then Return "Fail"
             mylist.RemoveAt(mylist.Count - 1)
         End If
 
