@@ -133,10 +133,8 @@ Public Class ClassDirectory
     Public Function ShowAllFilename(driver As String) As List(Of String)
         Dim s As New List(Of String)
         Dim fname As String
-        Dim fi As FileInfo
         s.Clear()
         For Each fname In My.Computer.FileSystem.GetFiles(driver, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-            fi = New FileInfo(fname)
             s.Add(fname)
         Next
         Return s
@@ -156,12 +154,10 @@ Public Class ClassDirectory
     Public Function ShowAllFilenameinDir(dir As String) As List(Of String)
         Dim s As New List(Of String)
         Dim fname As String
-        Dim fi As FileInfo
         s.Clear()
         ' Any error is swallowed and the list collected so far, usually empty, is returned.
         Try
             For Each fname In My.Computer.FileSystem.GetFiles(dir, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-                fi = New FileInfo(fname)
                 s.Add(fname)
             Next
         Catch ex As Exception
@@ -209,8 +205,8 @@ Public Class ClassDirectory
         Else
             file_no_path = arrayA(UBound(arrayA))
             Dir_no_path = arrayA(UBound(arrayA) - 1)
-            Dim not_use As String = Nothing
-            If CheckDirectoryFormat(Dir_no_path, not_use) Then
+            Dim errMsg_tmp As String = Nothing
+            If CheckDirectoryFormat(Dir_no_path, errMsg_tmp) Then
                 If file_no_path = Dir_no_path & ".std" Or file_no_path = "S" & Dir_no_path & ".std" Then
                     Return True
                 Else
@@ -219,7 +215,7 @@ Public Class ClassDirectory
                 End If
             Else
                 ' Passes the folder-format message through unchanged.
-                errMsg = not_use
+                errMsg = errMsg_tmp
                 Return False
             End If
 
