@@ -5,7 +5,7 @@ Public Class ClassLogin
     Dim passList As New List(Of String)
     Dim userPassfilename As String = My.Application.Info.DirectoryPath & "\" & "ubin"
     Dim adminPassfilename As String = My.Application.Info.DirectoryPath & "\" & "abin"
-    Dim key As Byte = CByte(&HAA)
+    Dim key As Byte = &HAA
 
 
 
@@ -15,7 +15,7 @@ Public Class ClassLogin
 
 
     Private Function DONibbleExchange(ByVal ch As Byte) As Byte
-        Return CByte((((ch And &HF0) >> 4) + ((ch And &HF) << 4)))
+        Return ((ch And &HF0) >> 4) + ((ch And &HF) << 4)
     End Function
 
     Private Function DoXORNibbleExchange(ByVal ch As Byte) As Byte
@@ -87,7 +87,6 @@ Public Class ClassLogin
         passList.Clear()
         For Each str_line In ReadLines(stream_r)
             If str_line = "" Then Continue For
-            str_all = ""
             str_all = DoXORNibbleExchangeForAll(str_line)
             str_line_array = Split(str_all, ",", 2)
             userList.Add(str_line_array(0))
@@ -110,7 +109,6 @@ Public Class ClassLogin
         user_combo.Items.Clear()
         For Each str_line In ReadLines(stream_r)
             If str_line = "" Then Continue For
-            str_all = ""
             str_all = DoXORNibbleExchangeForAll(str_line)
             str_line_array = Split(str_all, ",", 2)
             userList.Add(str_line_array(0))
