@@ -173,7 +173,7 @@ Public Class ClassFileConvert
         Dim bytes() As Byte
         Dim i As Integer
         Dim count As Integer
-        Dim asc_w As Byte
+        Dim pre_checksum As Byte
         For i = 0 To source_bytes.Length - 1
             count = i + 1
 
@@ -199,14 +199,14 @@ Public Class ClassFileConvert
                 '一般檔案
                 tobeencode = DoXORNibbleExchange(source_bytes(i))
                 mylist.Add(tobeencode)
-                asc_w = checksum
+                pre_checksum = checksum
                 checksum += source_bytes(i)
                 checksum = checksum Mod 256
             End If
         Next
         '最後一個不滿128的區塊，最後一個byte是檢查碼
         If count Mod 129 <> 0 Then
-            If asc_w <> source_bytes(count - 1) And if_quit Then Return "Fail"
+            If pre_checksum <> source_bytes(count - 1) And if_quit Then Return "Fail"
             mylist.RemoveAt(mylist.Count - 1)
         End If
 
@@ -231,7 +231,7 @@ Public Class ClassFileConvert
 
         Dim filer As New IO.StreamReader(filename)
         Dim asc_wi As Byte
-        Dim asc_w As Byte
+        Dim pre_checksum As Byte
         Dim count As Integer
         Dim checksum As Integer
         mylist.Clear()
@@ -249,7 +249,7 @@ Public Class ClassFileConvert
                 checksum = 0
             Else
                 '加入檢核碼
-                asc_w = checksum
+                pre_checksum = checksum
                 checksum += asc_wi
                 checksum = checksum Mod 256
                 '非檢核碼，一般byte，加入到list
@@ -260,7 +260,7 @@ Public Class ClassFileConvert
             filer.Close()
             Return True '有檢核碼而且，檢核碼通過
         Else
-            If asc_w = asc_wi Then
+            If pre_checksum = asc_wi Then
                 mylist.RemoveAt(mylist.Count - 1)
             Else
                 filer.Close()
@@ -277,7 +277,7 @@ Public Class ClassFileConvert
     End Function
 
     Private Function ReadFileWithCheck(ByVal filename As String, ByRef resultlist As List(Of Byte)) As Boolean
-        Dim asc_w As Byte
+        Dim pre_checksum As Byte
         Dim count As Integer
         Dim checksum As Integer
 
@@ -297,7 +297,7 @@ Public Class ClassFileConvert
 
             Else
                 '加入檢核碼
-                asc_w = checksum
+                pre_checksum = checksum
                 checksum += tsbytes(i)
                 checksum = checksum Mod 256
                 '非檢核碼，一般byte，加入到list
@@ -312,7 +312,7 @@ Public Class ClassFileConvert
 
             Return True '有檢核碼而且，檢核碼通過
         Else
-            If asc_w = tsbytes(count - 1) Then
+            If pre_checksum = tsbytes(count - 1) Then
                 mylist.RemoveAt(mylist.Count - 1)
                 resultlist = mylist
                 Return True
@@ -325,7 +325,7 @@ Public Class ClassFileConvert
     End Function
     Private Function ReadFileWithCheck(ByVal filename As String) As Boolean
 
-        Dim asc_w As Byte
+        Dim pre_checksum As Byte
         Dim count As Integer
         Dim checksum As Integer
         Dim blnl_return As Boolean = True
@@ -351,7 +351,7 @@ Public Class ClassFileConvert
 
 
                 '加入檢核碼
-                asc_w = checksum
+                pre_checksum = checksum
                 checksum += tsbytes(i)
                 checksum = checksum Mod 256
                 '非檢核碼，一般byte，加入到list
@@ -365,7 +365,7 @@ Public Class ClassFileConvert
         If count Mod 129 = 0 Then
             Return blnl_return
         Else
-            If asc_w <> tsbytes(count - 1) Then blnl_return = False
+            If pre_checksum <> tsbytes(count - 1) Then blnl_return = False
             mylist.RemoveAt(mylist.Count - 1)
             Return blnl_return
         End If
@@ -375,7 +375,7 @@ Public Class ClassFileConvert
 
     Private Function ReadFileWithCheck2(ByVal filename As String) As Boolean
 
-        Dim asc_w As Byte
+        Dim pre_checksum As Byte
         Dim count As Integer
         Dim checksum As Integer
 
@@ -399,7 +399,7 @@ Public Class ClassFileConvert
 
 
                 '加入檢核碼
-                asc_w = checksum
+                pre_checksum = checksum
                 checksum += AscW(Mid(tsbytes, count, 1))
                 checksum = checksum Mod 256
                 '非檢核碼，一般byte，加入到list
@@ -414,7 +414,7 @@ Public Class ClassFileConvert
 
             Return True '有檢核碼而且，檢核碼通過
         Else
-            If asc_w = AscW(Mid(tsbytes, count, 1)) Then
+            If pre_checksum = AscW(Mid(tsbytes, count, 1)) Then
                 mylist.RemoveAt(mylist.Count - 1)
                 Return True
             Else
@@ -428,7 +428,7 @@ Public Class ClassFileConvert
 
     Private Function ReadFileWithCheck__All_Pass(ByVal filename As String) As Boolean
 
-        Dim asc_w As Byte
+        Dim pre_checksum As Byte
         Dim count As Integer
         Dim checksum As Integer
         Dim blnl_return As Boolean
@@ -451,7 +451,7 @@ Public Class ClassFileConvert
 
 
                 '加入檢核碼
-                asc_w = checksum
+                pre_checksum = checksum
                 checksum += AscW(Mid(tsbytes, count, 1))
                 checksum = checksum Mod 256
                 '非檢核碼，一般byte，加入到list
@@ -466,12 +466,12 @@ Public Class ClassFileConvert
             blnl_return = True
             '有檢核碼而且，檢核碼通過
         Else
-            If asc_w = AscW(Mid(tsbytes, count, 1)) Then
+            If pre_checksum = AscW(Mid(tsbytes, count, 1)) Then
                 mylist.RemoveAt(mylist.Count - 1)
                 blnl_return = True
 
             Else
-                MsgBox(CStr(asc_w) & "! =" & CStr(AscW(Mid(tsbytes, count, 1)))) '有檢核碼，而且，檢核碼不通過
+                MsgBox(CStr(pre_checksum) & "! =" & CStr(AscW(Mid(tsbytes, count, 1)))) '有檢核碼，而且，檢核碼不通過
             End If
 
         End If
